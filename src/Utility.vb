@@ -83,8 +83,8 @@ Public Class Utility
         End Set
     End Property
     ''' <summary>
-    ''' A missing key yields an empty string, but a failed read falls back to "2", which also adds
-    ''' the time when the stamped name already exists.
+    ''' A missing key and a failed read both yield "2", which adds the time when the stamped name
+    ''' already exists.
     ''' </summary>
     Public Property OverWriteOption() As String
         Get
@@ -92,7 +92,7 @@ Public Class Utility
                 If (GetSetting(RegistrySoftwareTitle, "Options", "OverWriteOption", "") <> "") Then
                     Return GetSetting(RegistrySoftwareTitle, "Options", "OverWriteOption", "")
                 Else
-                    Return ""
+                    Return "2"
 
                 End If
             Catch ex As Exception
@@ -132,7 +132,7 @@ Public Class Utility
             Else
                 str2 = str1
             End If
-            If FileNamingOption = 1 Then
+            If FileNamingOption = "1" Then
                 strFunction = str2 & "_" & PersonalizeOption & "_"
             Else
                 strFunction = str2
@@ -243,6 +243,8 @@ Public Class Utility
             Return True
 
         Catch ex As Exception
+            _ErrorCode = ex
+            _ErrorString = ex.Message
             _Logger.Error(ex.Message & "|" & GetMyName() & "|" & WhoCalledMe())
             Return False
         End Try

@@ -19,5 +19,20 @@ Partial Friend Class MyApplication
         Me.MainForm = Global.prjQuickRename.frmRenameSettings
     End Sub
 
+    ''' <summary>
+    ''' Started with file paths, as Send To passes them, the tool stamps each one and ends without
+    ''' opening the settings window. A failed stamp is named in a message; the rest go on.
+    ''' </summary>
+    Private Sub MyApplication_Startup(ByVal sender As Object, ByVal e As Global.Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
+        If e.CommandLine.Count = 0 Then Return
+        Dim objUtility As New Global.prjQuickRename.Utility
+        For Each strFile As String In e.CommandLine
+            If Not objUtility.rename(strFile) Then
+                MessageBox.Show(strFile & vbCrLf & objUtility.ErrorString)
+            End If
+        Next
+        e.Cancel = True
+    End Sub
+
 End Class
 End Namespace
