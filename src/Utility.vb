@@ -27,7 +27,7 @@ Public Class Utility
 
     Private Function GetMyName() As String
 
-        Dim st As StackFrame = New StackFrame()
+        Dim st As StackFrame = New StackFrame(1)
         Dim sf As MethodBase = st.GetMethod()
 
         Return sf.Name
@@ -140,6 +140,7 @@ Public Class Utility
             str3 = strFunction
             Return str3
         Catch ex As Exception
+            _Logger.Error(ex.Message)
             Return ""
         End Try
     End Function
