@@ -111,34 +111,28 @@ Public Class Utility
     ''' </summary>
     Private Function InsertString(ByVal bIncludeTime As Boolean) As String
         Dim strMonth, strDay, strYear, strTime, strHour, strMinute, strSecond As String
-        Dim str1, str2, str3, strFunction As String
-        strTime = ""
-        str1 = ""
-        str2 = ""
-        strFunction = ""
+        Dim strDate, strStamp, strPrefix As String
         Try
             strMonth = fixLengthto2(Now.Month)
             ' The year is used as it is, without padding.
             strYear = Now.Year
             strDay = fixLengthto2(Now.Day)
-            strTime = Now.TimeOfDay.ToString
             strHour = fixLengthto2(Now.Hour)
             strMinute = fixLengthto2(Now.Minute)
             strSecond = fixLengthto2(Now.Second)
-            str1 = strYear & "_" & strMonth & "_" & strDay
+            strDate = strYear & "_" & strMonth & "_" & strDay
             strTime = strHour & "_" & strMinute & "_" & strSecond
             If bIncludeTime Then
-                str2 = str1 & "_" & strTime
+                strStamp = strDate & "_" & strTime
             Else
-                str2 = str1
+                strStamp = strDate
             End If
             If FileNamingOption = "1" Then
-                strFunction = str2 & "_" & PersonalizeOption & "_"
+                strPrefix = strStamp & "_" & PersonalizeOption & "_"
             Else
-                strFunction = str2
+                strPrefix = strStamp
             End If
-            str3 = strFunction
-            Return str3
+            Return strPrefix
         Catch ex As Exception
             _Logger.Error(ex.Message)
             Return ""
