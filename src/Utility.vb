@@ -190,33 +190,32 @@ Public Class Utility
     Private _Logger As Logger = LogManager.GetCurrentClassLogger()
     Public Function DetermineNewFileName(ByVal strFileName As String) As String
         Try
-            Dim strFolder As String
+            Dim strNewFileName As String
             Dim FileObj As FileInfo
             Dim strNameWOExt As String = ""
 
             FileObj = New FileInfo(strFileName)
-            strFolder = ""
             strNameWOExt = System.IO.Path.GetFileNameWithoutExtension(strFileName)
             ' The copy goes in the source's folder as prefix, then name, then extension. Extension
             ' keeps its dot, so "report.txt" keeps ".txt" at the end.
-            strFolder = DetermineFolderName(strFileName) & "\" & InsertString(False) & strNameWOExt & FileObj.Extension
+            strNewFileName = DetermineFolderName(strFileName) & "\" & InsertString(False) & strNameWOExt & FileObj.Extension
 
             ' The name changes only on a collision. With 0 it is kept, so the copy fails. With 1
             ' the date-only name is kept and the copy replaces the file. With 2 the time is added.
-            If DoesFileExist(strFolder) Then
+            If DoesFileExist(strNewFileName) Then
                 'Cancel.
                 If OverWriteOption = 0 Then
 
                 ElseIf OverWriteOption = 1 Then
                     strNameWOExt = System.IO.Path.GetFileNameWithoutExtension(strFileName)
-                    strFolder = DetermineFolderName(strFileName) & "\" & InsertString(False) & strNameWOExt & FileObj.Extension
+                    strNewFileName = DetermineFolderName(strFileName) & "\" & InsertString(False) & strNameWOExt & FileObj.Extension
 
                 ElseIf OverWriteOption = 2 Then
                     strNameWOExt = System.IO.Path.GetFileNameWithoutExtension(strFileName)
-                    strFolder = DetermineFolderName(strFileName) & "\" & InsertString(True) & strNameWOExt & FileObj.Extension
+                    strNewFileName = DetermineFolderName(strFileName) & "\" & InsertString(True) & strNameWOExt & FileObj.Extension
                 End If
             End If
-            Return strFolder
+            Return strNewFileName
         Catch ex As Exception
             _Logger.Error(ex.Message)
             Return ""
